@@ -77,8 +77,10 @@ Public Class DailyIconTrayForm
 
 	'" M E T H O D S "
 	Private Sub Form_Current_Day()
-		' This has no On Error handler, so a missing icon file raises an exception from the Tick
-		' handler.
+		' If an icon file is missing or unreadable, the failing statement is skipped and the tray
+		' keeps its previous icon; an icon that is replaced is disposed.
+		On Error Resume Next
+		Dim previous As Icon = TrayIcon.Icon
 		Select Case DateTime.Now.Day()
 			Case 1 : TrayIcon.Icon = New Icon(r + "\Icons\Icon1a.ico")
 			Case 2 : TrayIcon.Icon = New Icon(r + "\Icons\Icon2a.ico")
@@ -112,6 +114,7 @@ Public Class DailyIconTrayForm
 			Case 30 : TrayIcon.Icon = New Icon(r + "\Icons\Icon30a.ico")
 			Case 31 : TrayIcon.Icon = New Icon(r + "\Icons\Icon31a.ico")
 		End Select
+		If previous IsNot TrayIcon.Icon Then previous?.Dispose()
 	End Sub
 
 	''' <summary>

@@ -21,9 +21,16 @@ Public Class TrayTests
 		Assert.Equal("final", mark.Text)
 	End Sub
 
-	<Fact>
-	Public Sub ProgramKeepsRunningThroughTimerTicks()
-		Dim start As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AsposeObfuscator.exe") & """")
+	<Theory>
+	<InlineData(True)>
+	<InlineData(False)>
+	Public Sub ProgramKeepsRunningThroughTimerTicks(withIcons As Boolean)
+		Dim folder As String = AppDomain.CurrentDomain.BaseDirectory
+		If Not withIcons Then
+			folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+			File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AsposeObfuscator.exe"), Path.Combine(folder, "AsposeObfuscator.exe"))
+		End If
+		Dim start As New ProcessStartInfo("mono", """" & Path.Combine(folder, "AsposeObfuscator.exe") & """")
 		start.UseShellExecute = False
 		start.EnvironmentVariables("MONO_IOMAP") = "all"
 		Using program As Process = Process.Start(start)
@@ -32,6 +39,7 @@ Public Class TrayTests
 				Assert.False(program.HasExited)
 			Finally
 				If Not program.HasExited Then program.Kill()
+				If Not withIcons Then Directory.Delete(folder, True)
 			End Try
 		End Using
 	End Sub
