@@ -17,20 +17,20 @@ Partial Class DailyIconTrayForm
 	'NOTE: The following procedure is required by the Windows Form Designer
 	'It can be modified using the Windows Form Designer.  
 	'Do not modify it using the code editor.
-	Friend WithEvents DailyIconTray As System.Windows.Forms.Timer
+	Friend WithEvents DayTimer As System.Windows.Forms.Timer
 	Friend WithEvents TrayMenu As System.Windows.Forms.ContextMenu
 	Friend WithEvents TrayIcon As System.Windows.Forms.NotifyIcon
 	Friend WithEvents ExitMenuItem As System.Windows.Forms.MenuItem
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
 		Me.components = New System.ComponentModel.Container
-		Me.DailyIconTray = New System.Windows.Forms.Timer(Me.components)
+		Me.DayTimer = New System.Windows.Forms.Timer(Me.components)
 		Me.TrayMenu = New System.Windows.Forms.ContextMenu
 		Me.ExitMenuItem = New System.Windows.Forms.MenuItem
 		Me.TrayIcon = New System.Windows.Forms.NotifyIcon(Me.components)
 		'
-		'DailyIconTray
+		'DayTimer
 		'
-		Me.DailyIconTray.Enabled = True
+		Me.DayTimer.Enabled = True
 		'
 		'TrayMenu
 		'

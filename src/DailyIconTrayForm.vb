@@ -120,7 +120,7 @@ Public Class DailyIconTrayForm
 	''' <summary>
 	''' The timer interval is left at its default of 100 ms, so a date change shows within one tick.
 	''' </summary>
-	Private Sub Form_Timer(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DailyIconTray.Tick
+	Private Sub Form_Timer(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DayTimer.Tick
 		Form_Current_Day()
 	End Sub
 
