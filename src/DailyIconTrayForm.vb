@@ -120,18 +120,18 @@ Public Class DailyIconTrayForm
 	''' <summary>
 	''' The timer interval is left at its default of 100 ms, so a date change shows within one tick.
 	''' </summary>
-	Private Sub Form_Timer(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DayTimer.Tick
+	Private Sub DayTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DayTimer.Tick
 		Form_Current_Day()
 	End Sub
 
-	Private Sub mexit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitMenuItem.Click
+	Private Sub ExitMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitMenuItem.Click
 		' Hiding the icon first stops it lingering in the notification area after the process
 		' ends.
 		TrayIcon.Visible = False
 		Application.Exit()
 	End Sub
 
-	Private Sub ContextMenu1_Popup(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrayMenu.Popup
+	Private Sub TrayMenu_Popup(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrayMenu.Popup
 
 	End Sub
 End Class
