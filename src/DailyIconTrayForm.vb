@@ -70,7 +70,6 @@ Public Class DailyIconTrayForm
 			Case 30 : TrayIcon.Icon = New Icon(startupPath + "\Icons\Icon30a.ico")
 			Case 31 : TrayIcon.Icon = New Icon(startupPath + "\Icons\Icon31a.ico")
 		End Select
-		On Error Resume Next
 		If TrayIcon.Visible = True Then Exit Sub
 		TrayIcon.Visible = True
 	End Sub
