@@ -1,5 +1,5 @@
 'This is a sample custom attribute
-Public Class [Watermark]
+Public Class Watermark
     Inherits System.Attribute
     'Declare a string data member
     Dim sString As String
